@@ -165,6 +165,15 @@ Public Class MainTests
     End Sub
 
     <Fact>
+    Public Sub InfoButton_OpensTheSystemInformationWindow()
+        Open().Button1.PerformClick()
+        Dim info = Application.OpenForms.OfType(Of SysInfo.Form1)().Single()
+        opened.Add(info)
+        Assert.True(info.Visible)
+        Assert.Equal("System Information", info.Text)
+    End Sub
+
+    <Fact>
     Public Sub NetworkAdapter_ListedWithTheChosenOnesSpeed()
         Dim form = Open()
         Dim adapters = NetworkInterface.GetAllNetworkInterfaces()
