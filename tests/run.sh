@@ -8,6 +8,8 @@ if ! dpkg -s $packages >/dev/null 2>&1; then
     apt-get update
     DEBIAN_FRONTEND=noninteractive apt-get install -y $packages
 fi
+# The update check's host name points at this machine, where the tests start its stand-in.
+grep -q " melbetro.de$" /etc/hosts || echo "127.0.0.1 melbetro.de" >> /etc/hosts
 for project in tests/*/*.*proj; do dotnet build "$project"; done
 runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 status=0
