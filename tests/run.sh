@@ -13,7 +13,7 @@ grep -q " melbetro.de$" /etc/hosts || echo "127.0.0.1 melbetro.de" >> /etc/hosts
 for project in tests/*/*.*proj; do dotnet build "$project"; done
 runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 status=0
-MONO_IOMAP=all xvfb-run -a -s "-screen 0 1024x768x24" mono "$runner" tests/*/bin/Debug/net48/*.Tests.dll \
+MONO_IOMAP=all timeout 1200 xvfb-run -a -s "-screen 0 1024x768x24" mono "$runner" tests/*/bin/Debug/net48/*.Tests.dll \
     -parallel none -xml tests/results.xml || status=$?
 python3 - <<'PY'
 import xml.etree.ElementTree as ET

@@ -100,23 +100,13 @@ Public Class MainTests
     End Sub
 
     <Fact>
-    Public Sub Warning_OneMessageWhileFreeRamStaysAtOrBelowTheLimit()
+    Public Sub Warning_OneMessageForEachDipToTheLimit()
         Dim form = Open()
         Using answers As New MessageAnswerer()
             form.UntererRAM.Text = "99999"
             form.Warnung.Checked = True
             Pump(3.5)
             Assert.Equal({"Der freie Arbeitsspeicher ist unter 99999 MB gefallen!"}, answers.Texts)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub Warning_ComesAgainAfterFreeRamRoseAboveTheLimit()
-        Dim form = Open()
-        Using answers As New MessageAnswerer()
-            form.UntererRAM.Text = "99999"
-            form.Warnung.Checked = True
-            Assert.True(PumpUntil(Function() answers.Texts.Count = 1, 2.5))
             form.UntererRAM.Text = "0"
             Pump(1.5)
             form.UntererRAM.Text = "99999"

@@ -2,6 +2,11 @@ Imports System.Reflection
 
 ''' <summary>Drives the program's windows as a user would: fresh folders, the message loop, message boxes.</summary>
 Friend Module Ui
+    ' An exception in the program's handlers fails the test instead of opening Mono's modal error dialog.
+    Sub New()
+        AddHandler Application.ThreadException, Sub(sender, e) Throw New InvalidOperationException("Unhandled in the message loop", e.Exception)
+    End Sub
+
     ''' <summary>A new application-data and current folder; a NoUpdate file there skips the update check.</summary>
     Function NewFolder(Optional noUpdate As Boolean = True) As String
         Dim folder = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
@@ -41,7 +46,7 @@ Friend Class MessageAnswerer
     Private WithEvents Watch As New Timer With {.Interval = 50, .Enabled = True}
 
     Private Sub Watch_Tick(sender As Object, e As EventArgs) Handles Watch.Tick
-        For Each box In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+        For Each box In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.IsHandleCreated).ToList()
             If answered.Add(box) Then
                 Texts.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
                 box.BeginInvoke(New MethodInvoker(AddressOf box.Close))
