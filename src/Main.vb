@@ -12,7 +12,11 @@ Public Class Main
         Dim CPUAuslastung As Double, GesRamAnzeige As Double, BelegterParamter As Double, BelegterRamAnzeige As Double, AvailPhysParaMB As Double
         Dim GesRam As Double = My.Computer.Info.TotalPhysicalMemory
         Dim AvailPhysPara As Double = My.Computer.Info.AvailablePhysicalMemory
-        ' KeyPress lets only digits in and MaxLength is 5, so the limit is 0 to 99999 MB.
+        ' KeyPress lets only digits in and MaxLength is 5, so the limit is 0 to 99999 MB. KeyPress
+        ' runs before the key is applied, so a box emptied by Backspace or Delete becomes "0" here.
+        If UntererRAM.Text = Nothing Then
+            UntererRAM.Text = "0"
+        End If
         Dim UntererRamParam As Double = Convert.ToDouble(UntererRAM.Text)
 
         Dim NetInterfaces() As NetworkInterface
@@ -208,7 +212,8 @@ Public Class Main
             If Directory.Exists(ConfPath & "\melbetro.de\SysInfo") = False Then
                 Directory.CreateDirectory(ConfPath & "\melbetro.de\SysInfo")
             End If
-            If File.Exists(ConfPath & "\melbetro.de\SysInfo\conf.ini") = False Then
+            ' An empty file holds no settings and is written anew with the defaults.
+            If File.Exists(ConfPath & "\melbetro.de\SysInfo\conf.ini") = False OrElse FileLen(ConfPath & "\melbetro.de\SysInfo\conf.ini") = 0 Then
                 Dim writer As StreamWriter
                 Dim fs2 As FileStream
                 fs2 = New FileStream(ConfPath & "\melbetro.de\SysInfo\conf.ini", FileMode.Create)
@@ -299,7 +304,8 @@ Public Class Main
         conf(5) = Netzwerkkarten.Items(Netzwerkkarten.SelectedIndex)
         Netzread.ReadOnly = True
         Netzwrite.ReadOnly = True
-        AktTimer.Enabled = True
+        ' Runs again only when the activity display is on and the updates are not paused.
+        AktTimer.Enabled = Aktanz.Checked And StopStart.Text = "Anhalten"
     End Sub
 End Class
 End Namespace

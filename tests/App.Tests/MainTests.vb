@@ -127,6 +127,8 @@ Public Class MainTests
         form.UntererRAM.Text = ""
         press("5"c)
         Assert.Equal("0", form.UntererRAM.Text)
+        form.UntererRAM.Text = ""
+        Assert.True(PumpUntil(Function() form.UntererRAM.Text = "0", 1.5))
     End Sub
 
     <Fact>
