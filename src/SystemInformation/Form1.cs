@@ -34,10 +34,10 @@ public partial class Form1 : Form
         gpubox.Items.Clear();
         ListBox1.Items.Add(SysInfo.My.MyProject.Computer.Info.OSFullName);
         ListBox1.Items.Add(b2b(SysInfo.My.MyProject.Computer.Info.TotalPhysicalMemory));
-        // Uses the first drive in the list without checking that it is ready. TotalFreeSpace can
-        // throw on an empty removable drive.
-        ListBox1.Items.Add("Drive " + SysInfo.My.MyProject.Computer.FileSystem.Drives[0].VolumeLabel + " Free Space: " +
-                           b2b(SysInfo.My.MyProject.Computer.FileSystem.Drives[0].TotalFreeSpace));
+        // Uses the first drive that is ready: the label and free space of an empty removable drive
+        // throw.
+        ListBox1.Items.Add("Drive " + SysInfo.My.MyProject.Computer.FileSystem.Drives.First(drive => drive.IsReady).VolumeLabel + " Free Space: " +
+                           b2b(SysInfo.My.MyProject.Computer.FileSystem.Drives.First(drive => drive.IsReady).TotalFreeSpace));
         foreach (var drive in SysInfo.My.MyProject.Computer.FileSystem.Drives)
         {
             // Size and label properties of a drive that is not ready throw, so those rows show
@@ -125,7 +125,9 @@ public partial class Form1 : Form
     private void ListView1_SelectedIndexChanged(object sender, EventArgs e)
     {
         // Opens the Mount Point column (sub-item 3). Not-ready drives get three empty sub-items,
-        // so they pass an empty path rather than failing on the index.
+        // so they pass an empty path rather than failing on the index. Mono raises this event also
+        // for a double-click beside the rows, with nothing selected: then there is nothing to open.
+        if (ListView1.SelectedItems.Count == 0) return;
         SysInfo.My.MyProject.Forms.Explorer.open(ListView1.SelectedItems[0].SubItems[3].Text);
     }
 

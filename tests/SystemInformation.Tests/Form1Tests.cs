@@ -47,8 +47,11 @@ public class Form1Tests : IDisposable
         var row = form.ListView1.Items.Cast<ListViewItem>().Single(item => item.SubItems[3].Text == "/");
         Assert.Equal(form.b2b(root.TotalSize).ToString(), row.SubItems[1].Text);
         form.TabControl1.SelectedTab = form.TabPage2;
+        var activate = typeof(ListView).GetMethod("OnItemActivate", BindingFlags.NonPublic | BindingFlags.Instance);
+        activate.Invoke(form.ListView1, new object[] { EventArgs.Empty });
+        Assert.False(My.MyProject.Forms.Explorer.Visible);
         row.Selected = true;
-        typeof(ListView).GetMethod("OnItemActivate", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(form.ListView1, new object[] { EventArgs.Empty });
+        activate.Invoke(form.ListView1, new object[] { EventArgs.Empty });
         var explorer = My.MyProject.Forms.Explorer;
         Assert.True(explorer.Visible);
         Assert.Equal("/", explorer.Text);
