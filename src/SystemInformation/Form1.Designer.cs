@@ -38,8 +38,8 @@ public partial class Form1 : Form
     [field: AccessedThroughProperty("fr_space")]
     internal virtual ColumnHeader fr_space { get; set; }
 
-    [field: AccessedThroughProperty("sys_id")]
-    internal virtual ColumnHeader sys_id { get; set; }
+    [field: AccessedThroughProperty("mount_point")]
+    internal virtual ColumnHeader mount_point { get; set; }
 
     [field: AccessedThroughProperty("ImageList1")]
     internal virtual ImageList ImageList1 { get; set; }
@@ -62,14 +62,14 @@ public partial class Form1 : Form
     [AccessedThroughProperty("ListView2")]
     private ListView _ListView2;
 
-    [field: AccessedThroughProperty("filename")]
-    internal virtual ColumnHeader filename { get; set; }
+    [field: AccessedThroughProperty("display_name")]
+    internal virtual ColumnHeader display_name { get; set; }
 
-    [field: AccessedThroughProperty("Arch")]
-    internal virtual ColumnHeader Arch { get; set; }
+    [field: AccessedThroughProperty("resolution")]
+    internal virtual ColumnHeader resolution { get; set; }
 
-    [field: AccessedThroughProperty("driver")]
-    internal virtual ColumnHeader driver { get; set; }
+    [field: AccessedThroughProperty("bpp")]
+    internal virtual ColumnHeader bpp { get; set; }
 
     [field: AccessedThroughProperty("primary")]
     internal virtual ColumnHeader primary { get; set; }
@@ -172,15 +172,15 @@ public partial class Form1 : Form
         [DebuggerNonUserCode]
         set
         {
-            EventHandler value2 = ListView1_SelectedIndexChanged;
+            EventHandler handler = ListView1_ItemActivate;
             if (_ListView1 != null)
             {
-                _ListView1.ItemActivate -= value2;
+                _ListView1.ItemActivate -= handler;
             }
             _ListView1 = value;
             if (_ListView1 != null)
             {
-                _ListView1.ItemActivate += value2;
+                _ListView1.ItemActivate += handler;
             }
         }
     }
@@ -286,15 +286,15 @@ public partial class Form1 : Form
         [DebuggerNonUserCode]
         set
         {
-            EventHandler value2 = Button2_Click;
+            EventHandler handler = Button2_Click;
             if (_Button2 != null)
             {
-                _Button2.Click -= value2;
+                _Button2.Click -= handler;
             }
             _Button2 = value;
             if (_Button2 != null)
             {
-                _Button2.Click += value2;
+                _Button2.Click += handler;
             }
         }
     }
@@ -310,15 +310,15 @@ public partial class Form1 : Form
         [DebuggerNonUserCode]
         set
         {
-            EventHandler value2 = Button1_Click;
+            EventHandler handler = Button1_Click;
             if (_Button1 != null)
             {
-                _Button1.Click -= value2;
+                _Button1.Click -= handler;
             }
             _Button1 = value;
             if (_Button1 != null)
             {
-                _Button1.Click += value2;
+                _Button1.Click += handler;
             }
         }
     }
@@ -334,15 +334,15 @@ public partial class Form1 : Form
         [DebuggerNonUserCode]
         set
         {
-            EventHandler value2 = Button3_Click;
+            EventHandler handler = Button3_Click;
             if (_Button3 != null)
             {
-                _Button3.Click -= value2;
+                _Button3.Click -= handler;
             }
             _Button3 = value;
             if (_Button3 != null)
             {
-                _Button3.Click += value2;
+                _Button3.Click += handler;
             }
         }
     }
@@ -358,15 +358,15 @@ public partial class Form1 : Form
         [DebuggerNonUserCode]
         set
         {
-            EventHandler value2 = Button4_Click;
+            EventHandler handler = Button4_Click;
             if (_Button4 != null)
             {
-                _Button4.Click -= value2;
+                _Button4.Click -= handler;
             }
             _Button4 = value;
             if (_Button4 != null)
             {
-                _Button4.Click += value2;
+                _Button4.Click += handler;
             }
         }
     }
@@ -468,7 +468,7 @@ public partial class Form1 : Form
         v_label = new ColumnHeader();
         ttl_space = new ColumnHeader();
         fr_space = new ColumnHeader();
-        sys_id = new ColumnHeader();
+        mount_point = new ColumnHeader();
         ImageList1 = new ImageList(components);
         TabPage3 = new TabPage();
         ListBox2 = new ListBox();
@@ -476,9 +476,9 @@ public partial class Form1 : Form
         ListBox3 = new ListBox();
         TabPage5 = new TabPage();
         ListView2 = new ListView();
-        filename = new ColumnHeader();
-        Arch = new ColumnHeader();
-        driver = new ColumnHeader();
+        display_name = new ColumnHeader();
+        resolution = new ColumnHeader();
+        bpp = new ColumnHeader();
         primary = new ColumnHeader();
         TabPage6 = new TabPage();
         ListBox4 = new ListBox();
@@ -552,7 +552,7 @@ public partial class Form1 : Form
             v_label,
             ttl_space,
             fr_space,
-            sys_id
+            mount_point
         ]);
         ListView1.Dock = DockStyle.Fill;
         ListView1.GridLines = true;
@@ -570,8 +570,8 @@ public partial class Form1 : Form
         ttl_space.Width = 150;
         fr_space.Text = "Free Space";
         fr_space.Width = 150;
-        sys_id.Text = "Mount Point";
-        sys_id.Width = 150;
+        mount_point.Text = "Mount Point";
+        mount_point.Width = 150;
         ImageList1.ImageStream = (ImageListStreamer)resources.GetObject("ImageList1.ImageStream");
         ImageList1.TransparentColor = Color.Transparent;
         ImageList1.Images.SetKeyName(0, "Drive");
@@ -618,9 +618,9 @@ public partial class Form1 : Form
         TabPage5.UseVisualStyleBackColor = true;
         ListView2.Columns.AddRange(
         [
-            filename,
-            Arch,
-            driver,
+            display_name,
+            resolution,
+            bpp,
             primary
         ]);
         ListView2.Dock = DockStyle.Fill;
@@ -632,12 +632,12 @@ public partial class Form1 : Form
         ListView2.TabIndex = 0;
         ListView2.UseCompatibleStateImageBehavior = false;
         ListView2.View = View.Details;
-        filename.Text = "Name";
-        filename.Width = 200;
-        Arch.Text = "Resolution";
-        Arch.Width = 150;
-        driver.Text = "BPP";
-        driver.Width = 200;
+        display_name.Text = "Name";
+        display_name.Width = 200;
+        resolution.Text = "Resolution";
+        resolution.Width = 150;
+        bpp.Text = "BPP";
+        bpp.Width = 200;
         primary.Text = "Primary";
         primary.Width = 75;
         TabPage6.Controls.Add(ListBox4);
