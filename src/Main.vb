@@ -9,7 +9,7 @@ Public Class Main
     Private conf() As String
     Private ConfPath = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
     Private Sub Aktualisierung_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Aktualisierung_Timer.Tick
-        Dim CPUAuslastung As Double, GesRamAnzeige As Double, BelegterParamter As Double, BelegterRamAnzeige As Double, AvailPhysParaMB As Double
+        Dim CPUAuslastung As Double, GesRamAnzeige As Double, BelegterRam As Double, BelegterRamAnzeige As Double, AvailPhysParaMB As Double
         Dim GesRam As Double = My.Computer.Info.TotalPhysicalMemory
         Dim AvailPhysPara As Double = My.Computer.Info.AvailablePhysicalMemory
         ' KeyPress lets only digits in and MaxLength is 5, so the limit is 0 to 99999 MB. KeyPress
@@ -23,8 +23,8 @@ Public Class Main
 
         CPUAuslastung = Auslastung_PC.NextValue
         CPUAuslastung = Math.Round(CPUAuslastung, 0)
-        BelegterParamter = GesRam - AvailPhysPara
-        BelegterRamAnzeige = BelegterParamter / 1024 / 1024
+        BelegterRam = GesRam - AvailPhysPara
+        BelegterRamAnzeige = BelegterRam / 1024 / 1024
         BelegterRamAnzeige = Math.Round(BelegterRamAnzeige, 0)
         GesRamAnzeige = GesRam / 1024 / 1024
         GesRamAnzeige = Math.Round(GesRamAnzeige, 0)
@@ -48,9 +48,9 @@ Public Class Main
             WarnReset = False
         End If
         CPU_VAR_Lable.Text = CPUAuslastung.ToString
-        CPUBar.Value = CInt(CPUAuslastung.ToString)
+        CPUBar.Value = CInt(CPUAuslastung)
         RAM_Prozent_VAR_Lable.Text = RamBelegtinProz.ToString
-        RAMBar.Value = CInt(RamBelegtinProz.ToString)
+        RAMBar.Value = CInt(RamBelegtinProz)
         RAM_VAR_Lable.Text = BelegterRamAnzeige.ToString
         ' Copied every tick so the limit currently typed is saved on close.
         conf(4) = UntererRAM.Text
@@ -140,7 +140,7 @@ Public Class Main
 
         End Try
     End Sub
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StopStart.Click
+    Private Sub StopStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StopStart.Click
         ' The button caption is the only record of whether updates are paused. AktTimer resumes
         ' only when the activity display is on.
         If StopStart.Text = "Anhalten" Then
