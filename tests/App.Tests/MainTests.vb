@@ -1,7 +1,7 @@
 Imports System.Net.NetworkInformation
 Imports Microsoft.VisualBasic.Devices
 
-''' <summary>The monitor window, jobs 1 to 8, opened as the program opens it.</summary>
+''' <summary>The monitor window, opened as the program opens it.</summary>
 Public Class MainTests
     Implements IDisposable
 

@@ -1,6 +1,6 @@
 Imports System.Collections.Concurrent
 
-''' <summary>Job 9: the update check on start, against the update host's stand-in on this machine.</summary>
+''' <summary>The update check on start, against the update host's stand-in on this machine.</summary>
 Public Class UpdateTests
     Implements IDisposable
 

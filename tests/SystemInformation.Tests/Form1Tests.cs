@@ -10,7 +10,7 @@ using Xunit;
 
 namespace SysInfo.Tests;
 
-/// <summary>The System Information window, jobs 11 to 16, shown as the Info button shows it.</summary>
+/// <summary>The System Information window, shown as the Info button shows it.</summary>
 public class Form1Tests : IDisposable
 {
     private readonly Form1 form = new();
